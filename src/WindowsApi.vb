@@ -10,4 +10,8 @@ Class WindowsApi
     Public Shared Function ExtractIconEx(<[In](), MarshalAs(UnmanagedType.LPWStr)> lpszFile As String, nIconIndex As Integer, ByRef phiconLarge As IntPtr, ByRef phiconSmall As IntPtr, nIcons As UInteger) As UInteger
     End Function
 
+    <DllImport("user32.dll", SetLastError:=True)>
+    Public Shared Function DestroyIcon(hIcon As IntPtr) As Boolean
+    End Function
+
 End Class

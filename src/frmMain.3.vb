@@ -110,10 +110,10 @@ Partial Public Class frmMain
                                     ' ADCreateUser has succeeded, so these steps must stay inside
                                     ' this If.
                                     Dim usr As UserPrincipal = ADGetUser(txtUsername.Text)
-                                    ' A value of exactly 922337203684775807 is replaced by 0
+                                    ' A value of exactly 9223372036854775807 (never) is replaced by 0
                                     ' before it is handed to FromFileTime, which throws for counts
                                     ' outside the DateTime range.
-                                    If ADAccountExpires = 922337203684775807 Then
+                                    If ADAccountExpires = 9223372036854775807 Then
                                         ADAccountExpires = 0
                                     End If
                                     ' The expiry is written through the UserPrincipal and
@@ -553,7 +553,7 @@ Partial Public Class frmMain
             txtEmployeeID.Text = uid                'populated employee id field with Hashed ID
             txtUsername.Text = uid                  'populate username field with Hashed ID  
         Else
-            btnTemp.PerformClick()                  'Start again if value already in use, else SO will blow up
+            btnCon.PerformClick()                   'Start again if value already in use, else SO will blow up
         End If
 
 

@@ -247,7 +247,6 @@ Partial Class frmSearchAD
         'cboexObjType
         '
         Me.cboexObjType.DrawMode = System.Windows.Forms.DrawMode.OwnerDrawFixed
-        Me.cboexObjType.Enabled = False
         Me.cboexObjType.FormattingEnabled = True
         Me.cboexObjType.LastAcceptedSelectedIndex = -1
         Me.cboexObjType.Location = New System.Drawing.Point(12, 25)

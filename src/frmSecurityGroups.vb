@@ -74,7 +74,7 @@ Public Class frmSecurityGroups
             ' Binds with the operator credentials when AuthRequired is set, otherwise with a
             ' simple bind.
             If (My.Settings.AuthRequired) Then
-                pContext = New PrincipalContext(ContextType.Domain, currentDomain, OU, OpUsername, OpPassword)
+                pContext = New PrincipalContext(ContextType.Domain, currentDomain, OU, frmMain.OpUsername, frmMain.OpPassword)
             Else
                 pContext = New PrincipalContext(ContextType.Domain, currentDomain, OU, ContextOptions.SimpleBind)
             End If

@@ -1,0 +1,135 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports System.Xml
+Imports ADUserTool
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Starts the program as its own start does (My.MyApplication.Main) on an STA thread, against a
+''' fresh copy of the seed directory and with the settings of the seed's settings.cfg, and drives
+''' its forms from the test thread. Calls that may open a modal dialog are posted, the rest run
+''' through Invoke.
+''' </summary>
+Friend Class AppDriver
+    Implements IDisposable
+
+    Public ReadOnly DirectoryFile As String = Path.GetTempFileName()
+    Public Main As frmMain
+    Private ReadOnly UiThread As Thread
+
+    Public Sub New(Optional ByVal Settings As Action(Of ADUserTool.My.MySettings) = Nothing, Optional ByVal WaitForMain As Boolean = True)
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "directory.ldif"), DirectoryFile, True)
+        Environment.SetEnvironmentVariable("ADUSERTOOL_DIRECTORY", DirectoryFile)
+        LoadSettings(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "settings.cfg"))
+        If Settings IsNot Nothing Then Settings(ADUserTool.My.MySettings.Default)
+        UiThread = New Thread(Sub() ADUserTool.My.MyApplication.Main(New String() {}))
+        UiThread.SetApartmentState(ApartmentState.STA)
+        UiThread.IsBackground = True
+        UiThread.Start()
+        If WaitForMain Then
+            Main = WaitFor(Of frmMain)()
+            Run(Sub() Application.DoEvents())
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Sets every setting named in an exported settings file, as Settings > Import and Apply do.
+    ''' </summary>
+    Public Shared Sub LoadSettings(ByVal FileName As String)
+        Dim Settings = ADUserTool.My.MySettings.Default
+        Settings.Reset()
+        Dim Doc As New XmlDocument
+        Doc.Load(FileName)
+        For Each Node As XmlElement In Doc.SelectSingleNode("ADNewUser/Settings").ChildNodes
+            If TypeOf Settings(Node.Name) Is Specialized.StringCollection Then
+                Dim Items As New Specialized.StringCollection
+                For Each Item As XmlElement In Node.ChildNodes
+                    Items.Add(Item.InnerText)
+                Next
+                Settings(Node.Name) = Items
+            Else
+                Settings(Node.Name) = Convert.ChangeType(Node.InnerText, Settings(Node.Name).GetType())
+            End If
+        Next
+    End Sub
+
+    Public Function Ldif() As String
+        Return File.ReadAllText(DirectoryFile)
+    End Function
+
+    ''' <summary>
+    ''' Runs Action on the program's thread and waits for it.
+    ''' </summary>
+    Public Sub Run(ByVal Action As Action)
+        Main.Invoke(Action)
+    End Sub
+
+    Public Function [Get](Of T)(ByVal Func As Func(Of T)) As T
+        Return CType(Main.Invoke(Func), T)
+    End Function
+
+    ''' <summary>
+    ''' Starts Action on the program's thread without waiting, for clicks that open a modal dialog.
+    ''' </summary>
+    Public Sub Post(ByVal Action As Action)
+        Main.BeginInvoke(Action)
+    End Sub
+
+    Public Sub Click(ByVal Button As Button)
+        Post(Sub() Button.PerformClick())
+    End Sub
+
+    ''' <summary>
+    ''' Waits for a shown form of type T (and matching Test) and returns it.
+    ''' </summary>
+    Public Function WaitFor(Of T As Form)(Optional ByVal Test As Func(Of T, Boolean) = Nothing) As T
+        Dim Found As T = Nothing
+        Dim Limit As Date = Now.AddSeconds(30)
+        Do
+            Thread.Sleep(50)
+            For Each Frm As Form In Application.OpenForms.Cast(Of Form).ToList
+                If TypeOf Frm Is T AndAlso Frm.IsHandleCreated AndAlso Frm.Visible AndAlso (Test Is Nothing OrElse Test(Frm)) Then Found = Frm
+            Next
+        Loop Until Found IsNot Nothing Or Now > Limit
+        If Found Is Nothing Then Throw New TimeoutException("No " & GetType(T).Name & " appeared. Open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.GetType.Name & If(f.Visible, "", " (hidden)"))))
+        Thread.Sleep(100)
+        Return Found
+    End Function
+
+    ''' <summary>
+    ''' Waits for a message box, presses the button with ButtonText and returns the message.
+    ''' </summary>
+    Public Function Answer(ByVal ButtonText As String) As String
+        Dim Box As Form = WaitFor(Of Form)(Function(f) f.GetType.Name = "MessageBoxForm")
+        Dim BoxType As Type = Box.GetType
+        Dim Message As String = BoxType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Box)
+        Dim Buttons As Button() = BoxType.GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Box)
+        Dim Pressed As Button = Buttons.First(Function(b) b IsNot Nothing AndAlso b.Text.Replace("&", "") = ButtonText)
+        Box.Invoke(Sub() Pressed.PerformClick())
+        Return Message
+    End Function
+
+    ''' <summary>
+    ''' Waits until no message box or dialog is open on top of the main window.
+    ''' </summary>
+    Public Sub Settle()
+        Thread.Sleep(200)
+        Run(Sub() Application.DoEvents())
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If UiThread.IsAlive AndAlso Main IsNot Nothing AndAlso Not Main.IsDisposed Then
+            Main.BeginInvoke(Sub()
+                                 For Each Frm As Form In Application.OpenForms.Cast(Of Form).ToList
+                                     If Frm IsNot Main Then Frm.Close()
+                                 Next
+                                 Main.Dispose()
+                             End Sub)
+        End If
+        UiThread.Join(10000)
+        File.Delete(DirectoryFile)
+    End Sub
+
+End Class
