@@ -60,6 +60,16 @@ Friend Class AppDriver
     End Function
 
     ''' <summary>
+    ''' The LDIF record of DN, or Nothing when the directory has no such entry.
+    ''' </summary>
+    Public Function Entry(ByVal DN As String) As String
+        For Each Record As String In Ldif().Replace(vbCrLf, vbLf).Split({vbLf & vbLf}, StringSplitOptions.RemoveEmptyEntries)
+            If Record.StartsWith("dn: " & DN & vbLf, StringComparison.OrdinalIgnoreCase) Then Return Record
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
     ''' Runs Action on the program's thread and waits for it.
     ''' </summary>
     Public Sub Run(ByVal Action As Action)
@@ -112,6 +122,26 @@ Friend Class AppDriver
     End Function
 
     ''' <summary>
+    ''' Waits for a file dialog and opens FileName in it, or cancels it when FileName is Nothing.
+    ''' </summary>
+    Public Sub ChooseFile(ByVal FileName As String)
+        Dim Dialog As Form = WaitFor(Of Form)(Function(f) f.GetType.Name = "DialogForm")
+        Dim Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim Owner As Object = Dialog.GetType.GetField("owner", Flags).GetValue(Dialog)
+        Dim FileBox As ComboBox = GetType(FileDialog).GetField("fileNameComboBox", Flags).GetValue(Owner)
+        Dim Open As Button = GetType(FileDialog).GetField("openSaveButton", Flags).GetValue(Owner)
+        Dim Cancel As Button = GetType(FileDialog).GetField("cancelButton", Flags).GetValue(Owner)
+        Dialog.Invoke(Sub()
+                          If FileName Is Nothing Then
+                              Cancel.PerformClick()
+                          Else
+                              FileBox.Text = FileName
+                              Open.PerformClick()
+                          End If
+                      End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Waits until no message box or dialog is open on top of the main window.
     ''' </summary>
     Public Sub Settle()
@@ -121,11 +151,16 @@ Friend Class AppDriver
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If UiThread.IsAlive AndAlso Main IsNot Nothing AndAlso Not Main.IsDisposed Then
+            ' Dialogs are closed first, so the main window is disposed from its own message loop.
             Main.BeginInvoke(Sub()
                                  For Each Frm As Form In Application.OpenForms.Cast(Of Form).ToList
                                      If Frm IsNot Main Then Frm.Close()
                                  Next
+                             End Sub)
+            Thread.Sleep(200)
+            Main.BeginInvoke(Sub()
                                  Main.Dispose()
+                                 Application.ExitThread()
                              End Sub)
         End If
         UiThread.Join(10000)
