@@ -92,6 +92,23 @@ Friend Class AppDriver
     End Sub
 
     ''' <summary>
+    ''' Clicks a control that has no PerformClick, such as a check box, without waiting.
+    ''' </summary>
+    Public Sub ClickControl(ByVal Target As Control)
+        Post(Sub() Target.GetType.GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {EventArgs.Empty}))
+    End Sub
+
+    ''' <summary>
+    ''' Sends a key press to Target through its window procedure, as the keyboard would.
+    ''' </summary>
+    Public Sub PressKey(ByVal Target As Control, ByVal Key As Keys)
+        Run(Sub()
+                Dim Msg As Message = Message.Create(Target.Handle, &H100, New IntPtr(Key), IntPtr.Zero)
+                Target.GetType.GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {Msg})
+            End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Waits for a shown form of type T (and matching Test) and returns it.
     ''' </summary>
     Public Function WaitFor(Of T As Form)(Optional ByVal Test As Func(Of T, Boolean) = Nothing) As T
@@ -118,6 +135,7 @@ Friend Class AppDriver
         Dim Buttons As Button() = BoxType.GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Box)
         Dim Pressed As Button = Buttons.First(Function(b) b IsNot Nothing AndAlso b.Text.Replace("&", "") = ButtonText)
         Box.Invoke(Sub() Pressed.PerformClick())
+        Settle()
         Return Message
     End Function
 
