@@ -424,6 +424,8 @@ Partial Public Class frmMain
             chkBatchImport_Click(chkBatchImport, EventArgs.Empty)
             Exit Sub
         End If
+        ' Rows are coloured as their users are created, so the table is bound even when not shown.
+        frmImportTable.dgvBatchImport.DataSource = BatchTable
         Clear()
         With BatchTable.Rows(Index)
             txtEmployeeID.Text = .Item("ID").ToString

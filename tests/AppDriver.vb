@@ -133,7 +133,8 @@ Friend Class AppDriver
         Dim BoxType As Type = Box.GetType
         Dim Message As String = BoxType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Box)
         Dim Buttons As Button() = BoxType.GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Box)
-        Dim Pressed As Button = Buttons.First(Function(b) b IsNot Nothing AndAlso b.Text.Replace("&", "") = ButtonText)
+        Dim Pressed As Button = Buttons.FirstOrDefault(Function(b) b IsNot Nothing AndAlso b.Text.Replace("&", "") = ButtonText)
+        If Pressed Is Nothing Then Throw New InvalidOperationException("No " & ButtonText & " button in the message: " & Message)
         Box.Invoke(Sub() Pressed.PerformClick())
         Settle()
         Return Message
