@@ -365,13 +365,10 @@ Private Structure POINTAPI
     Public Function TextBoxCursorPos(ByVal txt As TextBox, ByVal X As Single, ByVal Y As Single) As Integer
         With txt
             Dim p As Point
-            ' Drag events report screen coordinates, but EM_CHARFROMPOS needs coordinates relative
-            ' to the text box.
+            ' Drag events report screen coordinates, but the character lookup needs coordinates
+            ' relative to the text box.
             p = .PointToClient(New Point(X, Y))
-            ' EM_CHARFROMPOS takes the client X in the low word and Y in the high word, and
-            ' returns the character index in the low word. For p = (30, 5) the lParam is 30 + 5 *
-            ' 65536 = 327710, and masking with 65535 drops the line number from the high word.
-            Return SendMessageLong(.Handle, EM_CHARFROMPOS, 0, p.X + (p.Y * 65536)) And 65535L
+            Return .GetCharIndexFromPosition(p)
         End With
     End Function
 

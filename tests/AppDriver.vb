@@ -15,14 +15,15 @@ Imports ADUserTool
 Friend Class AppDriver
     Implements IDisposable
 
+    Public Shared ReadOnly Here As String = Path.GetDirectoryName(GetType(AppDriver).Assembly.Location)
     Public ReadOnly DirectoryFile As String = Path.GetTempFileName()
     Public Main As frmMain
     Private ReadOnly UiThread As Thread
 
     Public Sub New(Optional ByVal Settings As Action(Of ADUserTool.My.MySettings) = Nothing, Optional ByVal WaitForMain As Boolean = True)
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "directory.ldif"), DirectoryFile, True)
+        File.Copy(Path.Combine(Here, "directory.ldif"), DirectoryFile, True)
         Environment.SetEnvironmentVariable("ADUSERTOOL_DIRECTORY", DirectoryFile)
-        LoadSettings(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "settings.cfg"))
+        LoadSettings(Path.Combine(Here, "settings.cfg"))
         If Settings IsNot Nothing Then Settings(ADUserTool.My.MySettings.Default)
         UiThread = New Thread(Sub() ADUserTool.My.MyApplication.Main(New String() {}))
         UiThread.SetApartmentState(ApartmentState.STA)
@@ -54,6 +55,13 @@ Friend Class AppDriver
             End If
         Next
     End Sub
+
+    ''' <summary>
+    ''' True until the program's own start returns, waiting up to a few seconds for it to end.
+    ''' </summary>
+    Public Function Running() As Boolean
+        Return Not UiThread.Join(3000)
+    End Function
 
     Public Function Ldif() As String
         Return File.ReadAllText(DirectoryFile)
@@ -165,18 +173,16 @@ Friend Class AppDriver
     ''' </summary>
     Public Sub Settle()
         Thread.Sleep(200)
-        Run(Sub() Application.DoEvents())
+        If Main IsNot Nothing AndAlso Not Main.IsDisposed Then Run(Sub() Application.DoEvents())
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        If UiThread.IsAlive AndAlso Main IsNot Nothing AndAlso Not Main.IsDisposed Then
-            ' Dialogs are closed first, so the main window is disposed from its own message loop.
-            Main.BeginInvoke(Sub()
-                                 For Each Frm As Form In Application.OpenForms.Cast(Of Form).ToList
-                                     If Frm IsNot Main Then Frm.Close()
-                                 Next
-                             End Sub)
-            Thread.Sleep(200)
+        ' Dialogs are closed first, so the main window is disposed from its own message loop.
+        For Each Frm As Form In Application.OpenForms.Cast(Of Form).ToList
+            If Frm IsNot Main AndAlso Frm.IsHandleCreated Then Frm.BeginInvoke(Sub() Frm.Close())
+        Next
+        Thread.Sleep(200)
+        If Main IsNot Nothing AndAlso Not Main.IsDisposed Then
             Main.BeginInvoke(Sub()
                                  Main.Dispose()
                                  Application.ExitThread()

@@ -7,28 +7,25 @@ Public Class DirectoryTests
     End Function
 
     ''' <summary>
-    ''' Waits until the tree's background loads have replaced every expanded "Loading..." node.
+    ''' Expands the tree along Path as a person would, waiting for each background load, and
+    ''' returns the last node.
     ''' </summary>
-    Private Shared Function Node(ByVal Tree As AdTreeViewForm, ByVal ParamArray Path As String()) As TreeNode
-        Dim Found As TreeNode = Nothing
-        Dim Limit As Date = Now.AddSeconds(20)
-        Do
-            Threading.Thread.Sleep(50)
-            Found = Tree.Invoke(Function()
-                                    Dim Nodes As TreeNodeCollection = Tree.DomainTreeView.Nodes
-                                    Dim Current As TreeNode = Nothing
-                                    For Each Name In Path
-                                        Current = Nodes.Cast(Of TreeNode).FirstOrDefault(Function(n) n.Text = Name)
-                                        If Current Is Nothing OrElse Not Tree.DomainTreeView.Enabled Then Return Nothing
-                                        If Name IsNot Path.Last Then
-                                            Current.Expand()
-                                            Nodes = Current.Nodes
-                                        End If
-                                    Next
-                                    Return Current
-                                End Function)
-        Loop Until Found IsNot Nothing Or Now > Limit
-        Return Found
+    Friend Shared Function Node(ByVal Tree As AdTreeViewForm, ByVal ParamArray Path As String()) As TreeNode
+        Dim Current As TreeNode = Nothing
+        For Each Name In Path
+            Dim Parent As TreeNode = Current
+            Dim Limit As Date = Now.AddSeconds(20)
+            Do
+                Threading.Thread.Sleep(50)
+                Current = Tree.Invoke(Function()
+                                          Dim Nodes = If(Parent Is Nothing, Tree.DomainTreeView.Nodes, Parent.Nodes).Cast(Of TreeNode)
+                                          If Not Tree.DomainTreeView.Enabled OrElse Nodes.Any(Function(n) n.Text = "Loading...") Then Return Nothing
+                                          Return Nodes.FirstOrDefault(Function(n) n.Text = Name)
+                                      End Function)
+            Loop Until Current IsNot Nothing Or Now > Limit
+            If Name IsNot Path.Last Then Tree.Invoke(Sub() Current.Expand())
+        Next
+        Return Current
     End Function
 
     <Fact>

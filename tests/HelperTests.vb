@@ -168,9 +168,7 @@ Public Class HelperTests
     Public Sub CancelClosesTheProgram()
         Using App As New AppDriver
             App.Click(App.Main.btnCancel)
-            Threading.Thread.Sleep(500)
-            Assert.True(App.Main.IsDisposed)
-            Assert.Empty(Application.OpenForms.OfType(Of frmMain))
+            Assert.False(App.Running)
         End Using
     End Sub
 
