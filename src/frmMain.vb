@@ -107,7 +107,7 @@ Partial Public Class frmMain
             Exit Sub
         End If
         LoadStuff()
-        lblVersion.Text = "v" & Application.ProductVersion
+        lblVersion.Text = "v" & My.Application.Info.Version.ToString
     End Sub
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
@@ -277,6 +277,7 @@ Partial Public Class frmMain
 
         AD.SearchScope = SearchScope.Subtree
         AD.Filter = "(&(objectCategory=group)(adminCount=1))"
+        AdminGroups.Clear()
         For Each Group As SearchResult In AD.FindAll()
             AdminGroups.Add(ADGetAttributes(Group, "distinguishedName"), ADGetAttributes(Group, "distinguishedName"))
         Next

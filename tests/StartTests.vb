@@ -16,4 +16,20 @@ Public Class StartTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub FirstStartOpensTheSettingsAndLoadsOnceTheyPointAtTheSeed()
+        Using App As New AppDriver(Sub(Settings) Settings.Reset(), WaitForMain:=False)
+            Assert.Contains("Please check your settings", App.Answer("OK"))
+            Dim Settings = App.WaitFor(Of frmSettings)()
+            Settings.BeginInvoke(Sub() Settings.btnImport.PerformClick())
+            App.ChooseFile(IO.Path.Combine(AppDriver.Here, "settings.cfg"))
+            App.Settle()
+            Settings.Invoke(Sub() Settings.btnApply.PerformClick())
+            App.Main = App.WaitFor(Of frmMain)()
+            Assert.Equal(3, App.Get(Function() App.Main.cboUserOU.Items.Count))
+            Assert.Equal(2, App.Get(Function() App.Main.cboOffice.Items.Count))
+            Assert.Equal(3, App.Get(Function() App.Main.cboDepartment.Items.Count))
+        End Using
+    End Sub
+
 End Class
