@@ -177,18 +177,22 @@ Friend Class AppDriver
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        ' Dialogs are closed first, so the main window is disposed from its own message loop.
-        For Each Frm As Form In Application.OpenForms.Cast(Of Form).ToList
-            If Frm IsNot Main AndAlso Frm.IsHandleCreated Then Frm.BeginInvoke(Sub() Frm.Close())
-        Next
-        Thread.Sleep(200)
+        ' Dialogs are closed from the newest down, each once the one above it has gone, and the
+        ' main window last, so every modal loop on the program's thread ends in turn.
+        Dim Limit As Date = Now.AddSeconds(10)
+        Do
+            Dim Top As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f IsNot Main AndAlso f.IsHandleCreated AndAlso f.Visible)
+            If Top Is Nothing Then Exit Do
+            Top.BeginInvoke(Sub() Top.Close())
+            Thread.Sleep(100)
+        Loop Until Now > Limit
         If Main IsNot Nothing AndAlso Not Main.IsDisposed Then
             Main.BeginInvoke(Sub()
                                  Main.Dispose()
                                  Application.ExitThread()
                              End Sub)
         End If
-        UiThread.Join(10000)
+        If Not UiThread.Join(10000) Then Console.WriteLine("The program did not end: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.GetType.Name & If(f.Visible, "", " (hidden)"))))
         File.Delete(DirectoryFile)
     End Sub
 
