@@ -4,13 +4,11 @@ Imports System.Runtime.InteropServices
 Namespace System.DirectoryServices.AccountManagement
 
     Public Enum ContextType
-        Machine = 0
         Domain = 1
     End Enum
 
     <Flags()>
     Public Enum ContextOptions
-        Negotiate = 1
         SimpleBind = 2
     End Enum
 

@@ -31,16 +31,6 @@ Namespace System.DirectoryServices
         Public Property Password As String
         Public Property AuthenticationType As AuthenticationTypes
 
-        Public Property Path() As String
-            Get
-                Return _path
-            End Get
-            Set(ByVal value As String)
-                _path = value
-                _properties = Nothing
-            End Set
-        End Property
-
         Public ReadOnly Property Properties() As PropertyCollection
             Get
                 EnsureBound()

@@ -75,7 +75,7 @@ Namespace System.DirectoryServices
                     Next
                     props.Add(name, New ResultPropertyValueCollection(typed))
                 Next
-                results.Add(New SearchResult(_searchRoot.MakePath(e.Dn), props))
+                results.Add(New SearchResult(props))
             Next
             Return New SearchResultCollection(results)
         End Function
@@ -133,13 +133,11 @@ Namespace System.DirectoryServices
     End Class
 
     Public Class SearchResult
-        Friend Sub New(ByVal path As String, ByVal properties As ResultPropertyCollection)
-            Me.Path = path
+        Friend Sub New(ByVal properties As ResultPropertyCollection)
             Me.Properties = properties
         End Sub
 
         Public ReadOnly Property Properties As ResultPropertyCollection
-        Public ReadOnly Property Path As String
     End Class
 
     Public Class ResultPropertyCollection
