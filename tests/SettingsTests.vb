@@ -286,6 +286,10 @@ Public Class SettingsTests
                 Assert.False(App.Running)
                 ADUserTool.My.MySettings.Default.Reload()
                 Assert.Equal("", ADUserTool.My.MySettings.Default.UserOU)
+                Dim Limit As Date = Now.AddSeconds(10)
+                Do While File.ReadAllText(Marker) = "" And Now < Limit
+                    Threading.Thread.Sleep(50)
+                Loop
                 Assert.Contains("ADUserTool.Tests.dll", File.ReadAllText(Marker))
             End Using
         Finally
