@@ -209,6 +209,8 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub picThumbnailPhoto_Click(sender As Object, e As EventArgs) Handles picThumbnailPhoto.Click
+        ' The right button opens the photo menu instead.
+        If TypeOf e Is MouseEventArgs AndAlso CType(e, MouseEventArgs).Button = MouseButtons.Right Then Exit Sub
         Using file As New OpenFileDialog
             file.Filter = "Image Files (*.jpg;*.jpeg;*.png;*.bmp;*.gif)|*.jpg;*.jpeg;*.png;*.bmp;*.gif"
             If file.ShowDialog() = Windows.Forms.DialogResult.OK Then
