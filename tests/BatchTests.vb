@@ -28,13 +28,7 @@ Public Class BatchTests
             Assert.Equal("ABerg", App.Get(Function() Main.txtUsername.Text))
             Assert.True(App.Get(Function() Main.btnSkip.Visible))
             App.Run(Sub() AccountTests.SelectItem(Main.cboUserOU, "Sales"))
-            App.Click(Main.btnNext)
-            Dim Pass = App.WaitFor(Of frmPasswordNew)()
-            Pass.Invoke(Sub()
-                            Pass.txtNewPass.Text = "Welcome#2026"
-                            Pass.txtConfirmPass.Text = "Welcome#2026"
-                            Pass.btnFinished.PerformClick()
-                        End Sub)
+            AccountTests.CreateWithPassword(App, "Welcome#2026")
             Assert.Contains("Continue Batch Import?", App.Answer("Yes"))
             Assert.NotNull(App.Entry("CN=Anna Q. Berg,OU=Sales,OU=Staff,DC=corp,DC=local"))
             Assert.Equal(Color.LightBlue, App.Get(Function() ADUserTool.My.MyProject.Forms.frmImportTable.dgvBatchImport.Rows(0).DefaultCellStyle.BackColor))
