@@ -226,6 +226,7 @@ Partial Public Class frmMain
 
     Private Sub DeleteToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles DeleteToolStripMenuItem1.Click
         picThumbnailPhoto.Image = Nothing
+        EnableUpdate()
     End Sub
 
     Private Sub txtUsername_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtUsername.TextChanged
@@ -504,6 +505,7 @@ Partial Public Class frmMain
 
         ResetPreviewSettings()
         picThumbnailPhoto.Image = Me.ThumbnailPhoto
+        EnableUpdate()
     End Sub
 
 #End Region

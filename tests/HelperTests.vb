@@ -121,10 +121,7 @@ Public Class HelperTests
             Assert.Null(App.Get(Function() Main.picThumbnailPhoto.Image))
             App.Run(Sub() Main.ResetToolStripMenuItem.PerformClick())
             Assert.NotNull(App.Get(Function() Main.picThumbnailPhoto.Image))
-            App.Run(Sub()
-                        Main.DeleteToolStripMenuItem1.PerformClick()
-                        Main.btnUpdate.Enabled = True
-                    End Sub)
+            App.Run(Sub() Main.DeleteToolStripMenuItem1.PerformClick())
             App.Click(Main.btnUpdate)
             App.Settle()
             Assert.DoesNotContain("thumbnailPhoto", App.Entry("CN=Mary Jones,OU=Support,OU=Staff,DC=corp,DC=local"))
