@@ -130,7 +130,11 @@ Public Class DirectoryTests
             Assert.Equal("DC=corp,DC=local", Tree.Invoke(Function() CType(Root, AdTreeNode).DistinguishedName))
             Dim Offboarded = Node(Tree, "corp.local", "Offboarded")
             Assert.Equal({"Departments", "Domain Controllers", "Groups", "Locations", "Offboarded", "Staff", "Users"}, Tree.Invoke(Function() Root.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray))
-            Tree.BeginInvoke(Sub() Tree.OKBtn.PerformClick())
+            ' The tree selects its top node when it takes the focus, so the selection is cleared first.
+            Tree.BeginInvoke(Sub()
+                                 Tree.DomainTreeView.SelectedNode = Nothing
+                                 Tree.OKBtn.PerformClick()
+                             End Sub)
             Assert.Contains("Please select a container", App.Answer("OK"))
             Tree.Invoke(Sub()
                             Tree.DomainTreeView.SelectedNode = Offboarded
