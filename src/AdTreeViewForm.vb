@@ -94,6 +94,10 @@ Class AdTreeViewForm
 
 #Region "Get DN Of Top-Level RootOU Container"
                 Using RootContainer As New DirectoryEntry("LDAP://" & _DomainController & ":389/" & rootNode.DistinguishedName)
+                    If Not String.IsNullOrEmpty(_Username) Then
+                        RootContainer.Username = _Username
+                        RootContainer.Password = _Password
+                    End If
                     ''first determine what type of object the base DN is so we set it correctly (e.g. setting 
                     ''the DN to dc=<domain>,dc=com because the root name is the name of the domain
                     Dim ClassType As String = RootContainer.SchemaClassName
@@ -396,6 +400,7 @@ Class AdTreeViewForm
 
     Private Sub btnDebug_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDebug.Click
         'If the selected object is a child of the RootOU from Settings then just do what you want.
+        If DomainTreeView.SelectedNode Is Nothing Then Exit Sub
         If IsChild(CType(DomainTreeView.SelectedNode, AdTreeNode).DistinguishedName) Then
             MsgBox("The Selected OU is a child of " & My.Settings.RootOU)
         Else

@@ -29,9 +29,9 @@ Public Class frmFind
             If FoundRows.Count > 0 Then
                 ' Iterate through the found rows and get the index of the found row and place the index in the FoundIndexs Array
                 For i As Integer = 0 To UBound(FoundRows)
-                    ' The table position is used as the grid row, so grid rows must be in table
-                    ' order.
-                    FoundIndexs(i) = frmMain.BatchTable.Rows.IndexOf(FoundRows(i))
+                    ' The row's position in the table's view is its grid row, so a grid sorted
+                    ' by a column header still selects the match.
+                    FoundIndexs(i) = frmMain.BatchTable.DefaultView.Cast(Of DataRowView).ToList.FindIndex(Function(v) v.Row Is FoundRows(i))
                 Next
                 ' Sorting makes Find Next step through matches from top to bottom.
                 Array.Sort(FoundIndexs)

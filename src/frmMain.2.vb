@@ -254,7 +254,7 @@ Partial Public Class frmMain
           ' Only the first thumbnailPhoto value is used.
           Dim photo_bytes As Byte() = CType(results(Idx).Properties("thumbnailPhoto")(0), Byte())
           Using ms As New MemoryStream(photo_bytes)
-            picThumbnailPhoto.Image = Image.FromStream(ms)
+            picThumbnailPhoto.Image = New Bitmap(Image.FromStream(ms))
             ThumbnailPhoto = CType(picThumbnailPhoto.Image, Bitmap)
           End Using
         Else
@@ -263,9 +263,9 @@ Partial Public Class frmMain
       End If
       'Set OU combobox and Group list
       MyDN = ADGetAttributes(results(Idx), "distinguishedName")
-      ' Takes the value of the second RDN, the user's container.
-      ' "CN=Jane,OU=Sales,DC=corp,DC=local" gives "Sales".
-      strUnit = Split(Split(MyDN, ",")(1), "=")(1)
+      ' Takes the value of the second RDN, the user's container; an escaped comma ("\,") does
+      ' not end an RDN. "CN=Jane,OU=Sales,DC=corp,DC=local" gives "Sales".
+      strUnit = Split(Regex.Split(MyDN, "(?<!\\),")(1), "=")(1)
       sParent = GetParentDN(MyDN)
       Dim i As Integer = 0
       ' The container can be missing from the list, for example when it lies below the depth
@@ -293,6 +293,8 @@ Partial Public Class frmMain
       If ADGetPasswordReset(UserName) Then chkChangePassword.Checked = True Else chkChangePassword.Checked = False
       chkAccountDisabled.Checked = ADGetLockoutStatus(UserName)
       If Edit = False Then txtUsername.Clear() Else txtUsername.Text = UserName
+      AD.Dispose()
+      Cursor.Current = Cursors.Default
       Return True
     Else
       AD.Dispose()

@@ -532,7 +532,7 @@ Partial Public Class frmMain
     ''' "OU=Sales,DC=corp,DC=local".
     ''' </summary>
     Private Function GetParentDN(ByVal DN As String) As String
-        Return DN.Substring(DN.IndexOf(",") + 1)
+        Return DN.Substring(System.Text.RegularExpressions.Regex.Match(DN, "(?<!\\),").Index + 1)
     End Function
 
     Public Shared Function GetEmbeddedIcon(ByVal Name As String) As Icon

@@ -137,7 +137,7 @@ Public Class frmSearchAD
         Dim strRDN, strObjectType, strDescription, strDN, strSAMAccountName As String
         Dim nImage As Integer
 
-        If (Results.Count <> 0) And (Not (Results Is Nothing)) Then
+        If (Not (Results Is Nothing)) AndAlso (Results.Count <> 0) Then
             For c As Integer = 0 To Results.Count - 1 Step 1
                 strRDN = ADGetAttributes(Results(c), "name")
                 ' objectClass holds several values and only the last is kept; that value picks the
@@ -174,6 +174,7 @@ Public Class frmSearchAD
         Dim myRootDSE As New DirectoryEntry("LDAP://RootDSE")
         Dim myRoot As String = _
            CType(myRootDSE.Properties("DefaultNamingContext").Value, String)
+        myRootDSE.Dispose()
         Return myRoot
     End Function
 
@@ -462,7 +463,7 @@ Public Class frmSearchAD
     End Class
 
     Private Sub frmSearchAD_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        If (Keys.Enter = e.KeyCode) And Keys.Control Then
+        If (Keys.Enter = e.KeyCode) And e.Control Then
             btnOK.PerformClick()
         End If
     End Sub

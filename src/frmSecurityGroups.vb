@@ -103,6 +103,8 @@ Public Class frmSecurityGroups
                         ' Stored entries are the group names that Apply saved, resolved again here
                         ' on every load.
                         Dim mGroup As GroupPrincipal = ADGetGroup(DefG)
+                        ' A group that no longer resolves is left out of the list.
+                        If mGroup Is Nothing Then Continue For
                         Dim mGItem As New ListViewItem
                         mGItem = Me.lvwGroups.Items.Add(mGroup.Name, 0)
                         mGItem.SubItems.Add(ADDSFolderFromDN(mGroup.DistinguishedName, True))
@@ -116,6 +118,8 @@ Public Class frmSecurityGroups
                 For Each grupa In My.Settings.AppGroups
                     If Not String.IsNullOrEmpty(grupa) Then
                         Dim mGroup As GroupPrincipal = ADGetGroup(grupa)
+                        ' A group that no longer resolves is left out of the list.
+                        If mGroup Is Nothing Then Continue For
                         Dim mGItem As New ListViewItem
                         mGItem = Me.lvwGroups.Items.Add(mGroup.Name, 0)
                         mGItem.SubItems.Add(ADDSFolderFromDN(mGroup.DistinguishedName, True))
@@ -128,6 +132,7 @@ Public Class frmSecurityGroups
 
     Private Function ADGetGroup(ByVal Group As String) As GroupPrincipal
         Dim pc As PrincipalContext = ADGetPrincipalContext()
+        If pc Is Nothing Then Return Nothing
         Dim g As GroupPrincipal = GroupPrincipal.FindByIdentity(pc, Group)
         Return g
     End Function

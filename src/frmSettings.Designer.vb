@@ -488,6 +488,7 @@ Partial Class frmSettings
         Me.chkEnableHomeFolder.Name = "chkEnableHomeFolder"
         Me.chkEnableHomeFolder.Size = New System.Drawing.Size(59, 17)
         Me.chkEnableHomeFolder.TabIndex = 0
+        Me.chkEnableHomeFolder.Tag = "HomeDirEnabled"
         Me.chkEnableHomeFolder.Text = "Enable"
         Me.ToolTipSettings.SetToolTip(Me.chkEnableHomeFolder, "Enable HomeDir Features")
         Me.chkEnableHomeFolder.UseVisualStyleBackColor = True

@@ -110,7 +110,7 @@ Private Structure POINTAPI
         My.Settings.AuthRequired = chkRequireAuth.Checked
         My.Settings.HomeDirEnabled = chkEnableHomeFolder.Checked
         My.Settings.HomeDirUNC = txtUNC.Text
-        My.Settings.HomeDrive = cboHomeDrive.SelectedItem.ToString
+        My.Settings.HomeDrive = Convert.ToString(cboHomeDrive.SelectedItem)
         My.Settings.HomeDirLock = chkChangeHomeDrive.Checked
         My.Settings.NamConPri = txtNCPri.Text
         My.Settings.NamConSec = txtNCSec.Text
@@ -309,6 +309,8 @@ Private Structure POINTAPI
             ' Boolean values must read "True" or "False", the same text the export writes with
             ' ToString.
             chkChangeHomeDrive.Checked = Convert.ToBoolean(xNode(chkChangeHomeDrive.Tag).InnerText)
+            chkRestrictOU.Checked = Convert.ToBoolean(xNode(chkRestrictOU.Tag).InnerText)
+            chkEnableHomeFolder.Checked = Convert.ToBoolean(xNode(chkEnableHomeFolder.Tag).InnerText)
             cboHomeDrive.SelectedItem = xNode(cboHomeDrive.Tag).InnerText
             txtUNC.Text = xNode(txtUNC.Tag).InnerText
             txtNCPri.Text = xNode(txtNCPri.Tag).InnerText

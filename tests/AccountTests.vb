@@ -154,6 +154,9 @@ Public Class AccountTests
             Assert.False(App.Get(Function() Main.chkChangePassword.Checked))
             Assert.False(App.Get(Function() Main.chkAccountDisabled.Checked))
             Assert.True(App.Get(Function() Main.btnDelete.Enabled))
+            IO.File.AppendAllText(App.DirectoryFile, vbLf & "dn: CN=Doe\, Jane,OU=Sales,OU=Staff,DC=corp,DC=local" & vbLf & "objectClass: user" & vbLf & "objectCategory: CN=Person,CN=Schema,CN=Configuration,DC=corp,DC=local" & vbLf & "cn: Doe, Jane" & vbLf & "sAMAccountName: jdoe" & vbLf & "primaryGroupID: 513" & vbLf & "accountExpires: 0" & vbLf)
+            Edit(App, "jdoe")
+            Assert.Equal({"Domain Users"}, App.Get(Function() Main.lvwGroups.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray))
         End Using
     End Sub
 

@@ -97,6 +97,12 @@ Public Class BatchTests
             Assert.Equal(2, Selected())
             Find.Invoke(Sub() Find.btnFindNext.PerformClick())
             Assert.Equal(0, Selected())
+            Table.Invoke(Sub() Table.dgvBatchImport.Sort(Table.dgvBatchImport.Columns("FIRST"), ComponentModel.ListSortDirection.Descending))
+            Find.Invoke(Sub()
+                            Find.txtFindString.Text = "Rep"
+                            Find.btnFindNext.PerformClick()
+                        End Sub)
+            Assert.Equal("John", Table.Invoke(Function() Table.dgvBatchImport.SelectedRows(0).Cells("FIRST").Value))
             Find.BeginInvoke(Sub()
                                  Find.txtFindString.Text = "zzz"
                                  Find.btnFindNext.PerformClick()

@@ -98,6 +98,9 @@ Public Class DirectoryTests
             Search.BeginInvoke(Sub() Search.btnOK.PerformClick())
             Assert.Contains("Please select", App.Answer("OK"))
             Assert.True(Search.Visible)
+            App.Post(Sub() App.PressKey(Search.txtName, Keys.Enter))
+            App.Settle()
+            Assert.Empty(Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType.Name = "MessageBoxForm"))
         End Using
     End Sub
 

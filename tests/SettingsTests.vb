@@ -21,7 +21,7 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub SettingsOpenWithSavedValuesAndApplyReloadsTheMainForm()
-        Using App As New AppDriver
+        Using App As New AppDriver(Sub(Settings) Settings.HomeDrive = "C:")
             Dim Settings = OpenSettings(App)
             Assert.Equal("OU=Staff,DC=corp,DC=local", Settings.Invoke(Function() Settings.txtUserOU.Text))
             Assert.Equal("<F.INITIAL><LAST>", Settings.Invoke(Function() Settings.txtNCPri.Text))
@@ -32,6 +32,7 @@ Public Class SettingsTests
                             End Sub)
             App.Settle()
             Assert.Equal("OU=Support,OU=Staff,DC=corp,DC=local", ADUserTool.My.MySettings.Default.UserOU)
+            Assert.Equal("", ADUserTool.My.MySettings.Default.HomeDrive)
             Assert.Equal({"Interns"}, App.Get(Function() App.Main.cboUserOU.Items.Cast(Of Object).Select(Function(i) i.ToString).ToArray))
             Assert.Equal({"Finance", "IT", "Marketing"}, App.Get(Function() App.Main.cboOffice.Items.Cast(Of Object).Select(Function(i) i.ToString).ToArray))
         End Using
@@ -97,6 +98,8 @@ Public Class SettingsTests
     Public Sub ImportReadsASettingsFileAndApplyKeepsIt()
         Using App As New AppDriver(Sub(Settings)
                                        Settings.UserOU = "OU=Support,OU=Staff,DC=corp,DC=local"
+                                       Settings.RestrictSearch = True
+                                       Settings.HomeDirEnabled = False
                                        Settings.AccountNames = New Specialized.StringCollection From {"Normal"}
                                        Settings.AccountNameCon = New Specialized.StringCollection From {"<RESERVED>"}
                                    End Sub)
@@ -106,6 +109,8 @@ Public Class SettingsTests
             App.Settle()
             Assert.Equal("OU=Staff,DC=corp,DC=local", Settings.Invoke(Function() Settings.txtUserOU.Text))
             Assert.Equal("H:", Settings.Invoke(Function() Settings.cboHomeDrive.Text))
+            Assert.False(Settings.Invoke(Function() Settings.chkRestrictOU.Checked))
+            Assert.True(Settings.Invoke(Function() Settings.chkEnableHomeFolder.Checked))
             Settings.Invoke(Sub() Settings.btnApply.PerformClick())
             App.Settle()
             Assert.Equal("OU=Staff,DC=corp,DC=local", ADUserTool.My.MySettings.Default.UserOU)
@@ -116,7 +121,7 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub SecurityGroupsAreListedAddedRemovedAndSaved()
-        Using App As New AppDriver
+        Using App As New AppDriver(Sub(Settings) Settings.AppGroups.Add("Retired Group"))
             Dim Settings = OpenSettings(App)
             Settings.BeginInvoke(Sub() Settings.btnSecApp.PerformClick())
             Dim Groups = App.WaitFor(Of frmSecurityGroups)()
@@ -155,7 +160,10 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub AnEmptySecurityGroupListIsRefused()
-        Using App As New AppDriver(Sub(Settings) Settings.SettingGroups.Clear())
+        Using App As New AppDriver(Sub(Settings)
+                                       Settings.SettingGroups.Clear()
+                                       Settings.SettingGroups.Add("Retired Group")
+                                   End Sub)
             Dim Settings = OpenSettings(App)
             Settings.BeginInvoke(Sub() Settings.btnSecSettings.PerformClick())
             Dim Groups = App.WaitFor(Of frmSecurityGroups)()
