@@ -18,7 +18,8 @@ Public Class frmImportTable
     Private Sub dvgBatchImport_CellMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvBatchImport.CellMouseDoubleClick
         ' A header click reports an index of -1, so it never starts an import.
         If e.RowIndex >= 0 And e.ColumnIndex >= 0 Then
-            frmMain.BatchCounter = e.RowIndex
+            ' The grid may be sorted by a column header, so its row is looked up in the table.
+            frmMain.BatchCounter = frmMain.BatchTable.Rows.IndexOf(dgvBatchImport.Rows(e.RowIndex).DataBoundItem.Row)
             frmMain.ImportUser(frmMain.BatchCounter)
         End If
     End Sub

@@ -130,8 +130,9 @@ Partial Public Class frmMain
                                     'batch import custom fucntionality start
                                     If chkBatchImport.Checked = True Then
                                         ' The light blue row marks a user created from that CSV
-                                        ' row; the colour is set before the counter moves on.
-                                        frmImportTable.dgvBatchImport.Rows(BatchCounter).DefaultCellStyle.BackColor = Color.LightBlue
+                                        ' row; the colour is set before the counter moves on. The
+                                        ' grid may be sorted, so the row's place in the view is used.
+                                        frmImportTable.dgvBatchImport.Rows(BatchTable.DefaultView.Cast(Of DataRowView).ToList.FindIndex(Function(v) v.Row Is BatchTable.Rows(BatchCounter))).DefaultCellStyle.BackColor = Color.LightBlue
                                         BatchCounter += 1
                                         ' The last row index is Rows.Count - 1. With 3 rows,
                                         ' creating row 2 moves the counter to 3, which ends the

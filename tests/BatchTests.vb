@@ -69,6 +69,12 @@ Public Class BatchTests
             Assert.Equal("Carl", App.Get(Function() Main.txtFirstName.Text))
             Table.Invoke(Sub() Table.TableToolStripMenuItem.PerformClick())
             Assert.Equal({Color.Empty, Color.LightBlue, Color.Empty}, Table.Invoke(Function() Enumerable.Range(0, 3).Select(Function(i) Table.dgvBatchImport.Rows(i).DefaultCellStyle.BackColor).ToArray))
+            Table.Invoke(Sub()
+                             Table.dgvBatchImport.Sort(Table.dgvBatchImport.Columns("FIRST"), ComponentModel.ListSortDirection.Descending)
+                             GetType(DataGridView).GetMethod("OnCellMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Table.dgvBatchImport, {New DataGridViewCellMouseEventArgs(1, 0, 0, 0, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))})
+                         End Sub)
+            App.Settle()
+            Assert.Equal("John", App.Get(Function() Main.txtFirstName.Text))
         End Using
         File.Delete(Csv)
     End Sub
