@@ -9,7 +9,7 @@ Public Class frmExpire
     ''' </summary>
     Public NewDate As DateTime
 
-    Private Sub MonthCalendar1_DateSelected(ByVal sender As Object, ByVal e As System.Windows.Forms.DateRangeEventArgs) Handles calExpire.DateSelected
+    Private Sub calExpire_DateSelected(ByVal sender As Object, ByVal e As System.Windows.Forms.DateRangeEventArgs) Handles calExpire.DateSelected
         dtpExpire.Value = calExpire.SelectionStart
     End Sub
 

@@ -15,7 +15,7 @@ Public Class frmImportTable
         Me.dgvBatchImport.Columns(Me.dgvBatchImport.Columns.Count - 1).AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
     End Sub
 
-    Private Sub dvgBatchImport_CellMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvBatchImport.CellMouseDoubleClick
+    Private Sub dgvBatchImport_CellMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvBatchImport.CellMouseDoubleClick
         ' A header click reports an index of -1, so it never starts an import.
         If e.RowIndex >= 0 And e.ColumnIndex >= 0 Then
             ' The grid may be sorted by a column header, so its row is looked up in the table.
@@ -61,18 +61,18 @@ Public Class frmImportTable
         frmFind.Show()
     End Sub
     Public Function UsernameBuilder(ByVal Username As String, ByVal Row As DataGridViewRow) As String
-        Dim FirstInital As String = String.Empty
+        Dim FirstInitial As String = String.Empty
         Dim LastInitial As String = String.Empty
         ' An empty first or last name gives an empty initial here instead of letting Substring(0,
         ' 1) throw. For FIRST "Anna" and LAST "Berg" the initials are "A" and "B".
-        If Len(Row.Cells("FIRST").Value.ToString) > 0 Then FirstInital = Row.Cells("FIRST").Value.ToString.Substring(0, 1)
+        If Len(Row.Cells("FIRST").Value.ToString) > 0 Then FirstInitial = Row.Cells("FIRST").Value.ToString.Substring(0, 1)
         If Len(Row.Cells("LAST").Value.ToString) > 0 Then LastInitial = Row.Cells("LAST").Value.ToString.Substring(0, 1)
 
         ' The tokens are replaced in this order, so any name text that contains a later token's
         ' text is replaced again by that later step.
         Username = Username.Replace(frmSettings.drgFirst.Text, Row.Cells("FIRST").Value.ToString)
         Username = Username.Replace(frmSettings.drgLast.Text, Row.Cells("LAST").Value.ToString)
-        Username = Username.Replace(frmSettings.drgFInitial.Text, FirstInital)
+        Username = Username.Replace(frmSettings.drgFInitial.Text, FirstInitial)
         Username = Username.Replace(frmSettings.drgLInitial.Text, LastInitial)
         Username = Username.Replace(frmSettings.drgEmployeeID.Text, Row.Cells("ID").Value.ToString)
 

@@ -294,10 +294,9 @@ Partial Public Class frmMain
                     Dim path As String = i.SubItems.Item(3).Text
                     Dim folder As String = ADDSFolderFromDN(path, True)
 
-                    Dim text As ListViewItem = New ListViewItem             'in the groups listview add each selected item
-                    text = Me.lvwGroups.Items.Add(name, 0)
-                    text.SubItems.Add(folder)
-                    text.SubItems.Add(path)
+                    Dim item As ListViewItem = Me.lvwGroups.Items.Add(name, 0) 'in the groups listview add each selected item
+                    item.SubItems.Add(folder)
+                    item.SubItems.Add(path)
 
                 Next
                 frm.Close()
@@ -344,13 +343,11 @@ Partial Public Class frmMain
     Private Sub cboOffice_SelectedIndexChanged(sender As ComboBox, e As EventArgs) Handles cboOffice.SelectedIndexChanged
 
         'Auto populate home drive directory path
-        Dim UsernameIndex As Integer = GetIndex(My.Settings.HomeDirUNC, frmSettings.drgOffice.Text)
-        ' This local UsernameIndex hides the class field, so the username position used by
-        ' txtUsername_TextChanged is not changed here.
+        Dim OfficeIndex As Integer = GetIndex(My.Settings.HomeDirUNC, frmSettings.drgOffice.Text)
         Dim Homedir As String() = Strings.Split(txtHomeDirectory.Text, "\")
         If ((cboOffice.SelectedIndex > -1) And (txtHomeDirectory.Text.Length > 0)) Then
             If (checkHomeDirFormat(Homedir) = True) Then
-                Homedir(UsernameIndex) = cboOffice.SelectedItem.Name
+                Homedir(OfficeIndex) = cboOffice.SelectedItem.Name
                 txtHomeDirectory.Text = String.Join("\", Homedir)
             Else
                 MsgBox("Incorrect HomeDir format")
@@ -363,13 +360,11 @@ Partial Public Class frmMain
     Private Sub cboDepartment_SelectedIndexChanged(sender As ComboBox, e As EventArgs) Handles cboDepartment.SelectedIndexChanged
 
         'Auto populate home drive directory path
-        Dim UsernameIndex As Integer = GetIndex(My.Settings.HomeDirUNC, frmSettings.drgDepartment.Text)
-        ' Also a local that hides the class field; it holds the department segment position taken
-        ' from HomeDirUNC.
+        Dim DepartmentIndex As Integer = GetIndex(My.Settings.HomeDirUNC, frmSettings.drgDepartment.Text)
         Dim Homedir As String() = Strings.Split(txtHomeDirectory.Text, "\")
         If ((cboDepartment.SelectedIndex > -1) And (txtHomeDirectory.Text.Length > 0)) Then
             If (checkHomeDirFormat(Homedir) = True) Then
-                Homedir(UsernameIndex) = cboDepartment.SelectedItem.Name
+                Homedir(DepartmentIndex) = cboDepartment.SelectedItem.Name
                 txtHomeDirectory.Text = String.Join("\", Homedir)
             Else
                 MsgBox("Incorrect HomeDir format")

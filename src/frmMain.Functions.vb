@@ -281,11 +281,10 @@ Partial Public Class frmMain
         ComboSelect(cboUserOU, strUnit)
       End If
       lvwGroups.Items.Clear()
-      For Each strOU1 In ADGetMemberOfGroups(UserName)
-        Dim item As New ListViewItem
-        item = lvwGroups.Items.Add(strOU1(0), 0)
-        item.SubItems.Add(strOU1(1))
-        item.SubItems.Add(strOU1(2))
+      For Each Group In ADGetMemberOfGroups(UserName)
+        Dim item As ListViewItem = lvwGroups.Items.Add(Group(0), 0)
+        item.SubItems.Add(Group(1))
+        item.SubItems.Add(Group(2))
       Next
       ' Items(0) requires ADGetMemberOfGroups to have returned at least one row.
       lvwGroups.Items(0).Font = New Font(lvwGroups.Font, FontStyle.Bold)

@@ -115,9 +115,9 @@ Public Class frmSecurityGroups
             End If
         Else
             If (My.Settings.AppGroups.Count > 0) Then
-                For Each grupa In My.Settings.AppGroups
-                    If Not String.IsNullOrEmpty(grupa) Then
-                        Dim mGroup As GroupPrincipal = ADGetGroup(grupa)
+                For Each AppG In My.Settings.AppGroups
+                    If Not String.IsNullOrEmpty(AppG) Then
+                        Dim mGroup As GroupPrincipal = ADGetGroup(AppG)
                         ' A group that no longer resolves is left out of the list.
                         If mGroup Is Nothing Then Continue For
                         Dim mGItem As New ListViewItem
@@ -137,14 +137,11 @@ Public Class frmSecurityGroups
         Return g
     End Function
 
-    ''' <summary>
-    ''' The string is converted to Boolean, so it must be "True", "False" or numeric.
-    ''' </summary>
-    Public Property Setting() As String
+    Public Property Setting() As Boolean
         Get
             Return _setting
         End Get
-        Set(ByVal value As String)
+        Set(ByVal value As Boolean)
             _setting = value
         End Set
     End Property

@@ -51,7 +51,7 @@ Private Structure POINTAPI
         ' This call is needed because setting Checked to its current value raises no
         ' CheckedChanged. Without it, the home folder controls would stay enabled when the setting
         ' is False.
-        HomeDirContralsEnabled(chkEnableHomeFolder.Checked)
+        HomeDirControlsEnabled(chkEnableHomeFolder.Checked)
         txtUNC.Text = My.Settings.HomeDirUNC
         txtNCPri.Text = My.Settings.NamConPri
         txtNCSec.Text = My.Settings.NamConSec
@@ -475,7 +475,7 @@ Private Structure POINTAPI
     ''' Every control in the group except the Enable box follows the value, so the box can always
     ''' turn the group back on.
     ''' </summary>
-    Private Sub HomeDirContralsEnabled(Optional ByVal Value As Boolean = Nothing)
+    Private Sub HomeDirControlsEnabled(Optional ByVal Value As Boolean = Nothing)
         For Each Ctrl As Control In grpHomeDir.Controls
             If Ctrl.Name <> chkEnableHomeFolder.Name Then
                 Ctrl.Enabled = Value
@@ -484,7 +484,7 @@ Private Structure POINTAPI
     End Sub
 
     Private Sub chkEnableHomeFolder_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkEnableHomeFolder.CheckedChanged
-        HomeDirContralsEnabled(sender.Checked)
+        HomeDirControlsEnabled(sender.Checked)
     End Sub
 
     Private Sub btnCustomAccountTypes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCustomAccountTypes.Click
