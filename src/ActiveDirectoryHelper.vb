@@ -5,8 +5,7 @@ Class ActiveDirectoryHelper
 
     Public Shared Function GetSingleDomainController(ByVal DomainName As String, ByVal ConnectionUsername As String, ByVal ConnectionPassword As String) As String
         ' Get single domain controller from DomainName
-        Dim DomainController As String = [Domain].GetDomain(GetDomainContext(DomainName, ConnectionUsername, ConnectionPassword)).FindDomainController.Name
-        Return DomainController
+        Return [Domain].GetDomain(GetDomainContext(DomainName, ConnectionUsername, ConnectionPassword)).FindDomainController.Name
     End Function
 
     Public Shared Function GetDomainContext(ByVal DomainName As String, ByVal ConnectionUsername As String, ByVal ConnectionPassword As String) As DirectoryContext

@@ -243,7 +243,7 @@ Class AdTreeViewForm
 
 			' Sort relies on AdTreeNode's own comparison; the list is sorted before it reaches the
 			' UI thread.
-			LoadFinished(True, Nothing, CType(RootNodeObject, AdTreeNode), TreeNodes)
+			LoadFinished(True, Nothing, RootNode, TreeNodes)
 		Catch ex As Exception
 			LoadFinished(False, "The following error was encountered whilst trying to load the domain objects: " & ex.Message, Nothing, Nothing)
 		End Try
@@ -339,7 +339,7 @@ Class AdTreeViewForm
                 DisableForm()
                 'Perform AD node load in line with the treeview
                 Dim th As New Thread(AddressOf LoadAdNodes)
-                th.Start(CType(e.Node, AdTreeNode))
+                th.Start(expandingNode)
             End If
         Catch ex As Exception
             MessageBox.Show("Internal Error - Failed to get required information from expanded container node: " & ex.Message, "Container Expand Error", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -8,7 +8,6 @@ Public Class frmAccountType
     Private Sub txtNCPri_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles txtNCPri.DragDrop
         Dim LabelDragged As Label = CType(e.Data.GetData(GetType(Label)), Label)
 
-        Dim TextBoxDragToStart As Integer
         Dim StringDrop As String
         Dim strPost As String
         Dim ClosestEndTag As Integer, ClosestStartTag As Integer, StartCursorPosition As Integer, EndCursorPosition As Integer
@@ -17,7 +16,6 @@ Public Class frmAccountType
         StringDragged = LabelDragged.Text
 
         StartCursorPosition = frmSettings.TextBoxCursorPos(sender, e.X, e.Y)
-        TextBoxDragToStart = StartCursorPosition
 
         'parse pre- and post- cursor-position text that is located outside <MACROS>
         strPre = sender.Text.Substring(0, StartCursorPosition)
@@ -90,18 +88,14 @@ Public Class frmAccountType
         ' Work on copies so the settings stay unchanged until Apply; an empty setting yields an
         ' empty array.
         Dim colAccountNames(My.Settings.AccountNames.Count - 1) As String
-        Dim i As Integer
 
         My.Settings.AccountNames.CopyTo(colAccountNames, 0)
         AccountNames.AddRange(colAccountNames)
-
-        i = 0
 
         Dim colAccountNameCon(My.Settings.AccountNameCon.Count - 1) As String
         My.Settings.AccountNameCon.CopyTo(colAccountNameCon, 0)
         AccountNameCon.AddRange(colAccountNameCon)
 
-        i = 0
         ReloadCombo()
         ' Needs at least one stored type, and index 0 is treated as the reserved entry.
         cboAccountTypes.SelectedIndex = 0
@@ -151,8 +145,6 @@ Public Class frmAccountType
     End Sub
 
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
-        Dim index As Integer
-        index = cboAccountTypes.SelectedIndex
         ' If either field is empty, nothing happens and no message is shown.
         If txtAccountTypeName.Text.Length > 0 And txtNCPri.Text.Length > 0 Then
             ' StringCollection.Contains is case-sensitive, so names differing only in case count

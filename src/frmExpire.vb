@@ -84,7 +84,6 @@ Public Class frmExpire
         '
         '
         '================================================================================================
-        Dim L As Int64 = Convert.ToInt64(numUnits.Value)
         Dim d As DateTime = dtpExpire.Value
 
         ' The first unit is selected at load, so Days applies by default. A count of zero leaves

@@ -78,14 +78,14 @@ Public Class frmFind
         Return sb.ToString()
     End Function
 
-    Private Sub SelectRow(ByVal Index)
+    Private Sub SelectRow(ByVal Index As Integer)
         '================================================================================================
         ' Used to make the passed row the active and selected row in the Import Table.
         '
         '================================================================================================
-        ADUserTool.frmImportTable.dgvBatchImport.Rows(CInt(Index)).Selected = True
+        ADUserTool.frmImportTable.dgvBatchImport.Rows(Index).Selected = True
         ' The grid scrolls so the match is the top visible row.
-        ADUserTool.frmImportTable.dgvBatchImport.FirstDisplayedScrollingRowIndex = CInt(Index)
+        ADUserTool.frmImportTable.dgvBatchImport.FirstDisplayedScrollingRowIndex = Index
     End Sub
 
     Private Sub txtFindString_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtFindString.TextChanged

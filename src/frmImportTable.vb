@@ -40,15 +40,10 @@ Public Class frmImportTable
         Next
     End Sub
     Private Function RelocateMe() As Point
-        Dim xx As Integer = frmMain.Location.X + frmMain.Size.Width
-        Dim yy As Integer = frmMain.Location.Y
-
-        RelocateMe = New Point(xx, yy)
+        RelocateMe = New Point(frmMain.Location.X + frmMain.Size.Width, frmMain.Location.Y)
     End Function
     Private Function SizeMe() As Size
-        Dim HeightofForm As Integer = frmMain.Height
-
-        SizeMe = New Size(Me.Width, HeightofForm)
+        SizeMe = New Size(Me.Width, frmMain.Height)
     End Function
 
     Private Sub frmImportTable_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown

@@ -270,14 +270,10 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub chkbtnHelp_Click(sender As System.Object, e As System.EventArgs) Handles chkbtnHelp.Click
-        Dim Help As Boolean = True
-        Dim det As Boolean = ToolTip1.Active
-        Select Case det
+        Select Case ToolTip1.Active
             Case False
                 ToolTip1.Active = True
-            ' Help is True, so this case matches when tooltips are on; each click flips
-            ' ToolTip1.Active.
-            Case Help
+            Case True
                 ToolTip1.Active = False
         End Select
     End Sub

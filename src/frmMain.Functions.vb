@@ -416,10 +416,10 @@ Partial Public Class frmMain
     ' The -1 also drops the comma before "DC=".
     Dim TrimmedDN As String = dn.Substring(0, dn.IndexOf("DC=") - 1)
     ' True converts to -1 and is negated to 1, so Trim skips aDN(0), the leaf. False gives 0.
-    Dim Suffix As Single = Math.Abs(-Trim)
+    Dim Suffix As Integer = Math.Abs(-Trim)
     Dim aDN() As String = Split(TrimmedDN, ",")
     ADDSFolderFromDN = Net.NetworkInformation.IPGlobalProperties.GetIPGlobalProperties().DomainName.ToUpper
-    For i = (aDN.Count() - 1) To CInt(Suffix) Step -1
+    For i = (aDN.Count() - 1) To Suffix Step -1
       ADDSFolderFromDN &= "/" & Split(aDN(i), "=")(1)
     Next i
 

@@ -120,8 +120,7 @@ Public Class frmSearchAD
                 ADSearch.Filter = "(&(objectCategory=" & Filter & "))"
             End If
 
-            Dim ADResults As DirectoryServices.SearchResultCollection = ADSearch.FindAll()
-            Return ADResults
+            Return ADSearch.FindAll()
         Catch ex As Exception
             MsgBox(ex.Message)
             Return Nothing
@@ -155,8 +154,7 @@ Public Class frmSearchAD
                     Case "GROUP"
                         nImage = 1
                 End Select
-                Dim lvi As New ListViewItem
-                lvi = lvw.Items.Add(strRDN, nImage)
+                Dim lvi As ListViewItem = lvw.Items.Add(strRDN, nImage)
                 ' Subitem order is fixed: type, description, DN, sAMAccountName. btnOK reads DN
                 ' from subitem 3 and the account name from subitem 4.
                 lvi.SubItems.Add(StrConv(strObjectType, VbStrConv.ProperCase))
@@ -201,14 +199,9 @@ Public Class frmSearchAD
     ''' first part with no "=" throws at strTokens(1).
     ''' </summary>
     Public Function ADDNtoPath(ByVal dn As String) As String
-        Dim strFull(), strTokens(), strJoined, Token As String
+        Dim strFull(), strTokens() As String
         strFull = Split(dn, ",")
         strTokens = Split(strFull(0), "=")
-        strJoined = Nothing
-
-        For Each Token In strTokens
-            strJoined = strJoined & "|" & Token
-        Next
 
         Return strTokens(1)
 
@@ -385,8 +378,7 @@ Public Class frmSearchAD
         e.DrawBackground()
         e.DrawFocusRectangle()
         Dim item As New ComboItem()
-        Dim bounds As New Rectangle()
-        bounds = e.Bounds
+        Dim bounds As Rectangle = e.Bounds
         Try
             ' An item built without an icon makes DrawIcon throw, and the catch then draws its
             ' text alone at the left edge. Index -1 draws the form caption.

@@ -15,7 +15,7 @@ Public Class frmSecurityGroups
     ''' "CORP.LOCAL/Staff/IT".
     ''' </summary>
     Public Function ADDSFolderFromDN(ByVal dn As String, Optional ByVal Trim As Boolean = False) As String
-        Dim t As Single = Math.Abs(CInt(Trim)), stringSeparators() As String
+        Dim t As Integer = Math.Abs(CInt(Trim)), stringSeparators() As String
         Dim instring As String
         ' The DN must contain "DC=" after at least one other part, or Substring throws.
         instring = dn.Substring(0, dn.IndexOf("DC=") - 1)
@@ -43,7 +43,6 @@ Public Class frmSecurityGroups
                     ' Subitem 3 of a search result is used as the distinguished name.
                     mGroup = lvi.SubItems(3).Text
                     mFolder = ADDSFolderFromDN(mGroup, True)
-                    nlvi = New ListViewItem
                     ' Image index 0 is the group icon set up in LoadStuff.
                     nlvi = Me.lvwGroups.Items.Add(resGroup, 0)
                     nlvi.SubItems.Add(mFolder)
@@ -105,8 +104,7 @@ Public Class frmSecurityGroups
                         Dim mGroup As GroupPrincipal = ADGetGroup(DefG)
                         ' A group that no longer resolves is left out of the list.
                         If mGroup Is Nothing Then Continue For
-                        Dim mGItem As New ListViewItem
-                        mGItem = Me.lvwGroups.Items.Add(mGroup.Name, 0)
+                        Dim mGItem As ListViewItem = Me.lvwGroups.Items.Add(mGroup.Name, 0)
                         mGItem.SubItems.Add(ADDSFolderFromDN(mGroup.DistinguishedName, True))
                         mGItem.SubItems.Add(mGroup.DistinguishedName)
                     End If
@@ -120,8 +118,7 @@ Public Class frmSecurityGroups
                         Dim mGroup As GroupPrincipal = ADGetGroup(AppG)
                         ' A group that no longer resolves is left out of the list.
                         If mGroup Is Nothing Then Continue For
-                        Dim mGItem As New ListViewItem
-                        mGItem = Me.lvwGroups.Items.Add(mGroup.Name, 0)
+                        Dim mGItem As ListViewItem = Me.lvwGroups.Items.Add(mGroup.Name, 0)
                         mGItem.SubItems.Add(ADDSFolderFromDN(mGroup.DistinguishedName, True))
                         mGItem.SubItems.Add(mGroup.DistinguishedName)
                     End If
@@ -133,8 +130,7 @@ Public Class frmSecurityGroups
     Private Function ADGetGroup(ByVal Group As String) As GroupPrincipal
         Dim pc As PrincipalContext = ADGetPrincipalContext()
         If pc Is Nothing Then Return Nothing
-        Dim g As GroupPrincipal = GroupPrincipal.FindByIdentity(pc, Group)
-        Return g
+        Return GroupPrincipal.FindByIdentity(pc, Group)
     End Function
 
     Public Property Setting() As Boolean

@@ -39,10 +39,7 @@ Private Structure POINTAPI
         ' Z:, codes 68 to 90.
         cboHomeDrive.Items.Add("")
         For i As Int16 = Convert.ToInt16("D"c) To Convert.ToInt16("Z"c)
-            Dim HDrive As String
-            Dim ltr As Char = Convert.ToChar(i)
-            HDrive = ltr & ":"
-            cboHomeDrive.Items.Add(HDrive)
+            cboHomeDrive.Items.Add(Convert.ToChar(i) & ":")
         Next
         If My.Settings.HomeDrive IsNot Nothing Then
             cboHomeDrive.SelectedItem = My.Settings.HomeDrive
@@ -152,7 +149,6 @@ Private Structure POINTAPI
         Dim strTxtA As String
         Dim DropText As String = b.Text
         Dim idxPos As Integer = TextBoxCursorPos(sender, e.X, e.Y)
-        Dim idxCurPos As Integer = idxPos
 
         strTxtA = sender.Text.Substring(0, idxPos)
         Dim strTxtB As String = sender.Text.Substring(idxPos)
@@ -432,7 +428,6 @@ Private Structure POINTAPI
         Dim strTxtA As String
         Dim DropText As String = b.Text
         Dim idxPos As Integer = TextBoxCursorPos(sender, e.X, e.Y)
-        Dim idxCurPos As Integer = idxPos
 
         strTxtA = sender.Text.Substring(0, idxPos)
         Dim strTxtB As String = sender.Text.Substring(idxPos)
