@@ -110,10 +110,10 @@ Partial Public Class frmMain
                                     ' ADCreateUser has succeeded, so these steps must stay inside
                                     ' this If.
                                     Dim usr As UserPrincipal = ADGetUser(txtUsername.Text)
-                                    ' A value of exactly 9223372036854775807 (never) is replaced by 0
+                                    ' A value of exactly Long.MaxValue (never) is replaced by 0
                                     ' before it is handed to FromFileTime, which throws for counts
                                     ' outside the DateTime range.
-                                    If ADAccountExpires = 9223372036854775807 Then
+                                    If ADAccountExpires = Long.MaxValue Then
                                         ADAccountExpires = 0
                                     End If
                                     ' The expiry is written through the UserPrincipal and

@@ -273,7 +273,7 @@ Partial Public Class frmMain
         Dim Policy As SearchResult = AD.FindAll()(0)
         minPwdLength = ADGetAttributes(Policy, "minPwdLength")
         ' minPwdAge is a negative count of 100-nanosecond intervals.
-        minPwdAge = -CLng(ADGetAttributes(Policy, "minPwdAge")) \ 864000000000
+        minPwdAge = -CLng(ADGetAttributes(Policy, "minPwdAge")) \ TimeSpan.TicksPerDay
         pwdHistoryLength = ADGetAttributes(Policy, "pwdHistoryLength")
         msDS_PasswordComplexityEnabled = (ADGetAttributes(Policy, "pwdProperties") And 1) = 1
 
